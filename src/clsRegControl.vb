@@ -23,13 +23,13 @@ Public Class clsRegControl
         End Set
     End Property
     Public Function Get_Key(ByVal key As String)
-        oRegKey = Registry.CurrentUser.OpenSubKey(strPath)
+        oRegKey = Registry.CurrentUser.CreateSubKey(strPath)
         sValue = oRegKey.GetValue(key, strDefaultValue)
         Return sValue
     End Function
 
     Public Function Set_Key(ByVal Key As String, ByVal Value As String)
-        oRegKey = Registry.CurrentUser.OpenSubKey(strPath, True)
+        oRegKey = Registry.CurrentUser.CreateSubKey(strPath)
         oRegKey.SetValue(Key, Value)
         Dim strCheck As String
         strCheck = Get_Key(Key)
