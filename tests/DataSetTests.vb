@@ -11,6 +11,15 @@ Public Class DataSetTests
         Return bf.Deserialize(ms)
     End Function
 
+    Private Function XmlAndBack(Of T As {DataSet, New})(ByVal ds As T) As T
+        Dim ms As New MemoryStream
+        ds.WriteXml(ms)
+        ms.Position = 0
+        Dim dsBack As New T
+        dsBack.ReadXml(ms)
+        Return dsBack
+    End Function
+
     Private Function PhotoList() As dsPhotoList
         Dim ds As New dsPhotoList
         ds.Photo.AddPhotoRow("IMG_01.jpg", "Lake")
@@ -32,11 +41,7 @@ Public Class DataSetTests
 
     <Fact>
     Public Sub PhotoListComesBackFromXml()
-        Dim ms As New MemoryStream
-        PhotoList().WriteXml(ms)
-        ms.Position = 0
-        Dim ds As New dsPhotoList
-        ds.ReadXml(ms)
+        Dim ds As dsPhotoList = XmlAndBack(PhotoList())
         Assert.Equal(3, ds.Photo.Count)
         Assert.Equal("IMG_03.jpg", ds.Photo.FindByImage_Number(2).Filename)
     End Sub
@@ -59,12 +64,7 @@ Public Class DataSetTests
         Dim ds As New dsTypes
         ds.Photo.AddPhotoRow("Landscape")
         ds.Photo.AddPhotoRow("Portrait")
-        Dim ms As New MemoryStream
-        ds.WriteXml(ms)
-        ms.Position = 0
-        Dim dsXml As New dsTypes
-        dsXml.ReadXml(ms)
-        For Each dsBack As dsTypes In New dsTypes() {dsXml, CType(SerializeAndBack(ds), dsTypes)}
+        For Each dsBack As dsTypes In New dsTypes() {XmlAndBack(ds), CType(SerializeAndBack(ds), dsTypes)}
             Assert.Equal(2, dsBack.Photo.Count)
             Assert.Equal("Landscape", dsBack.Photo(0).Type)
             Assert.Equal("Portrait", dsBack.Photo(1).Type)
