@@ -25,12 +25,14 @@ Public Class clsRegControl
     Public Function Get_Key(ByVal key As String)
         oRegKey = Registry.CurrentUser.CreateSubKey(strPath)
         sValue = oRegKey.GetValue(key, strDefaultValue)
+        oRegKey.Close()
         Return sValue
     End Function
 
     Public Function Set_Key(ByVal Key As String, ByVal Value As String)
         oRegKey = Registry.CurrentUser.CreateSubKey(strPath)
         oRegKey.SetValue(Key, Value)
+        oRegKey.Close()
         Dim strCheck As String
         strCheck = Get_Key(Key)
         If StrComp(strCheck, Value) = 0 Then

@@ -119,9 +119,9 @@ Public Class FormTests
         clsreg.KeyPath = KeyPath
         clsreg.DefaultValue = "none"
         Registry.CurrentUser.DeleteSubKeyTree(KeyPath, False)
+        Assert.Equal("none", clsreg.Get_Key("NoSuchValue"))
         clsreg.Set_Key("TestValue", "42")
         Assert.Equal("42", clsreg.Get_Key("TestValue"))
-        Assert.Equal("none", clsreg.Get_Key("NoSuchValue"))
     End Sub
 
 End Class
