@@ -17,7 +17,6 @@ Public Class About
         clsreg.KeyPath = "Software\melreVo\Negative"
         Dim sreader As System.IO.StreamReader 'setup streamreader
         Dim sUser As String
-        Dim x As Boolean
         sUser = clsreg.Get_Key("UserName")
 
         Label2.Text = "Copyright " & Chr(169) & " 2004"
@@ -39,8 +38,7 @@ Public Class About
             lblicense.Text &= sreader.ReadLine & vbCrLf
         Loop
         sreader.Close()
-        x = Button1.Focus()
-        x.Equals(True)
+        Button1.Focus()
 
     End Sub
 
